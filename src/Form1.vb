@@ -30,6 +30,10 @@ Public Class Form1
 
     End Sub
 
+    Private Sub LinkLabel4_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
+        System.Diagnostics.Process.Start(CStr(e.Link.LinkData))
+    End Sub
+
     ''' <summary>
     ''' Maps one hexadecimal character, in either case, to 0..15; any other string returns 0.
     ''' </summary>
@@ -101,6 +105,7 @@ Public Class Form1
         End If
 
         Try
+            SerialPort1.PortName = ComboBox_porte_seriali.Text
             SerialPort1.Open()
             Btn_invia.Enabled = True
             BtnStop.Enabled = True
@@ -123,7 +128,7 @@ Public Class Form1
         Btn_leggi_num_riavvii.Enabled = False
         Btn_cambio_PW.Enabled = False
         Btn_azzera_num_riavvii.Enabled = False
-        Btn_reset_password.Enabled = True
+        Btn_reset_password.Enabled = False
         BtnStart.Enabled = True
 
         SerialPort1.Close()
