@@ -40,10 +40,10 @@ Public Class Form1Tests
         Return messaggi
     End Function
 
-    ''' <summary>Starts the key stand-in with this reboot count, types its path and clicks Start.</summary>
-    Private Sub AvviaChiave(ByVal riavvii As Integer)
+    ''' <summary>Starts the key stand-in with 7 reboots, types its path and clicks Start.</summary>
+    Private Sub AvviaChiave()
         Dim script As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "key-standin.sh")
-        chiave = Process.Start(New ProcessStartInfo("bash", script & " " & porta & " " & riavvii) With {.UseShellExecute = False})
+        chiave = Process.Start(New ProcessStartInfo("bash", script & " " & porta & " 7") With {.UseShellExecute = False})
         For attesa As Integer = 1 To 100
             If File.Exists(porta) Then Exit For
             Threading.Thread.Sleep(100)
@@ -95,7 +95,7 @@ Public Class Form1Tests
         Assert.Equal(1, Clicca(form.BtnStart))
         Assert.All(Comandi(), Sub(pulsante) Assert.False(pulsante.Enabled))
 
-        AvviaChiave(7)
+        AvviaChiave()
         Assert.True(form.SerialPort1.IsOpen)
         Assert.Equal(porta, form.SerialPort1.PortName)
         Assert.All(Comandi(), Sub(pulsante) Assert.True(pulsante.Enabled))
@@ -109,7 +109,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub SendMostraIlRisultatoAttesoELaRisposta()
-        AvviaChiave(7)
+        AvviaChiave()
         form.TxtSend.Text = "?000005"
         Assert.Equal(0, Clicca(form.Btn_invia))
         Assert.Equal(" 940304", form.Lbl_atteso.Text)
@@ -124,7 +124,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub LeggeEAzzeraIlNumeroDiRiavvii()
-        AvviaChiave(7)
+        AvviaChiave()
         Assert.Equal(0, Clicca(form.Btn_leggi_num_riavvii))
         Assert.Equal("7", Risposta())
 
@@ -139,7 +139,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub CambiaERipristinaLaPassword()
-        AvviaChiave(7)
+        AvviaChiave()
         form.TxtSend.Text = "PB631D5"
         Clicca(form.Btn_invia)
         Assert.Equal("OK", Risposta())
@@ -167,7 +167,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub BootloaderAvvisaSoltanto()
-        AvviaChiave(7)
+        AvviaChiave()
         Assert.Equal(1, Clicca(form.Btn_bootloader))
         NienteInviato()
     End Sub
