@@ -73,6 +73,7 @@ Public Class Form1
 
                 ' The six password characters are read most significant first as a 24-bit number,
                 ' each digit weighted by a power of 16; for example "00001F" gives 1*16 + 15 = 31.
+                If Len(TextBox1.Text) <> 6 Then MessageBox.Show("Occorre inserire una password di 6 caratteri esadecimali, ad esempio B631D5 ")
                 Dim valore As Integer = ToHex(TextBox1.Text.Substring(0, 1)) * 1048576
                 valore = ToHex(TextBox1.Text.Substring(1, 1)) * 65536 + valore
                 valore = ToHex(TextBox1.Text.Substring(2, 1)) * 4096 + valore
@@ -86,6 +87,7 @@ Public Class Form1
                 Lbl_atteso.Text = Str((CLng(stringa) Xor valore) Mod 1000000)
 
                 If SerialPort1.IsOpen Then
+                    TxtRicevuto.Clear()
                     SerialPort1.Write(TxtSend.Text)
                 Else
                     MessageBox.Show("Prima di inviare un comando occorre aprire la comunicazione seriale")
@@ -136,7 +138,7 @@ Public Class Form1
 
     ''' <summary>
     ''' Data arrives on a worker thread, and ReadExisting returns only what is buffered, so a reply
-    ''' may come in pieces and each piece replaces the previous text.
+    ''' may come in pieces: each piece is added to the text, which is cleared when a frame is sent.
     ''' </summary>
     Private Sub SerialPort1_DataReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
         Dim response As String
@@ -153,11 +155,11 @@ Public Class Form1
         ' If these threads are different, it returns true.
         If Me.TxtRicevuto.InvokeRequired Then
             ' Marshals the call onto the UI thread, because controls must only be touched from the
-            ' thread that created them.
+            ' thread that created them; it does not wait, as Close on the UI thread waits for this one.
             Dim d As New SetTextCallback(AddressOf SetText)
-            Me.Invoke(d, New Object() {[text]})
+            Me.BeginInvoke(d, New Object() {[text]})
         Else
-            TxtRicevuto.Text = [text]
+            TxtRicevuto.AppendText([text])
         End If
     End Sub
     Delegate Sub SetTextCallback(ByVal [text] As String)
@@ -175,6 +177,7 @@ Public Class Form1
             ' Fixed commands pad their argument to six characters so the key still receives a full
             ' frame.
             TxtSend.Text = "Nabcdef"
+            TxtRicevuto.Clear()
             SerialPort1.Write(TxtSend.Text)
         End If
     End Sub
@@ -183,6 +186,7 @@ Public Class Form1
         If SerialPort1.IsOpen Then
             MessageBox.Show("Attenzione, questo comando funziona solo se, preventivamente, e' stato inviato il comando di autenticazione con la password che è Pxxxxxx dove xxxxxx e' la password scelta")
             TxtSend.Text = "Labcdef"
+            TxtRicevuto.Clear()
             SerialPort1.Write(TxtSend.Text)
         End If
     End Sub
@@ -193,6 +197,7 @@ Public Class Form1
             If Len(TxtCambio_PW.Text) = 6 Then
                 ' "h" plus six characters keeps the same seven-character frame used by the other
                 ' commands.
+                TxtRicevuto.Clear()
                 SerialPort1.Write("h" & TxtCambio_PW.Text)
             Else
                 MessageBox.Show("Occorre inserire una password di 6 caratteri esadecimali, ad esempio B631D5 ")
@@ -203,6 +208,7 @@ Public Class Form1
     Private Sub Btn_reset_password_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_reset_password.Click
         If SerialPort1.IsOpen Then
             TxtSend.Text = "Zabcdef"
+            TxtRicevuto.Clear()
             SerialPort1.Write(TxtSend.Text)
         End If
     End Sub

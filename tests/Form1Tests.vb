@@ -52,17 +52,18 @@ Public Class Form1Tests
         Assert.Equal(0, Clicca(form.BtnStart))
     End Sub
 
-    ''' <summary>
-    ''' Mono never raises DataReceived: raises it from a worker thread, as the runtime would, until
-    ''' the key's whole answer stands in Ricevuto.
-    ''' </summary>
-    Private Function Risposta() As String
+    ''' <summary>Mono never raises DataReceived: raises it from a worker thread, as the runtime would.</summary>
+    Private Function Evento() As Task
         Dim onDataReceived As MethodInfo = GetType(SerialPort).GetMethod("OnDataReceived", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(SerialDataReceivedEventArgs)}, Nothing)
-        form.TxtRicevuto.Text = ""
+        Return Task.Run(Sub() onDataReceived.Invoke(form.SerialPort1, New Object() {Nothing}))
+    End Function
+
+    ''' <summary>Raises DataReceived until the key's whole answer stands in Ricevuto.</summary>
+    Private Function Risposta() As String
         For attesa As Integer = 1 To 50
             Threading.Thread.Sleep(100)
-            Dim evento As Task = Task.Run(Sub() onDataReceived.Invoke(form.SerialPort1, New Object() {Nothing}))
-            Do Until evento.IsCompleted
+            Dim lettura As Task = Evento()
+            Do Until lettura.IsCompleted
                 Application.DoEvents()
             Loop
             If form.TxtRicevuto.Text.EndsWith(vbLf) Then Exit For
@@ -101,6 +102,11 @@ Public Class Form1Tests
         Assert.All(Comandi(), Sub(pulsante) Assert.True(pulsante.Enabled))
         Assert.False(form.BtnStart.Enabled)
 
+        ' On .NET, Close waits for the thread that raises DataReceived while the answer arrives.
+        form.TxtSend.Text = "?000005"
+        Clicca(form.Btn_invia)
+        Threading.Thread.Sleep(300)
+        Assert.True(Evento().Wait(2000))
         Clicca(form.BtnStop)
         Assert.False(form.SerialPort1.IsOpen)
         Assert.All(Comandi(), Sub(pulsante) Assert.False(pulsante.Enabled))
