@@ -141,10 +141,8 @@ Public Class Form1
     ''' may come in pieces: each piece is added to the text, which is cleared when a frame is sent.
     ''' </summary>
     Private Sub SerialPort1_DataReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
-        Dim response As String
         Try
-            response = CStr(SerialPort1.ReadExisting())
-            SetText(response)
+            SetText(SerialPort1.ReadExisting())
         Catch ex As Exception
         End Try
     End Sub
