@@ -37,7 +37,7 @@ Partial Class Form1
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Lbl_atteso = New System.Windows.Forms.Label()
         Me.Label4 = New System.Windows.Forms.Label()
-        Me.TextBox1 = New System.Windows.Forms.TextBox()
+        Me.TxtPassword = New System.Windows.Forms.TextBox()
         Me.Btn_bootloader = New System.Windows.Forms.Button()
         Me.Btn_leggi_num_riavvii = New System.Windows.Forms.Button()
         Me.Btn_azzera_num_riavvii = New System.Windows.Forms.Button()
@@ -196,13 +196,13 @@ Partial Class Form1
         Me.Label4.TabIndex = 44
         Me.Label4.Text = "Password (esadecimale)"
         '
-        'TextBox1
+        'TxtPassword
         '
-        Me.TextBox1.Location = New System.Drawing.Point(407, 39)
-        Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.Size = New System.Drawing.Size(64, 20)
-        Me.TextBox1.TabIndex = 45
-        Me.TextBox1.Text = "B631D5"
+        Me.TxtPassword.Location = New System.Drawing.Point(407, 39)
+        Me.TxtPassword.Name = "TxtPassword"
+        Me.TxtPassword.Size = New System.Drawing.Size(64, 20)
+        Me.TxtPassword.TabIndex = 45
+        Me.TxtPassword.Text = "B631D5"
         '
         'Btn_bootloader
         '
@@ -291,7 +291,7 @@ Partial Class Form1
         Me.Controls.Add(Me.Btn_azzera_num_riavvii)
         Me.Controls.Add(Me.Btn_leggi_num_riavvii)
         Me.Controls.Add(Me.Btn_bootloader)
-        Me.Controls.Add(Me.TextBox1)
+        Me.Controls.Add(Me.TxtPassword)
         Me.Controls.Add(Me.Label4)
         Me.Controls.Add(Me.Lbl_atteso)
         Me.Controls.Add(Me.Label1)
@@ -328,7 +328,7 @@ Partial Class Form1
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Lbl_atteso As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtPassword As System.Windows.Forms.TextBox
     Friend WithEvents Btn_bootloader As System.Windows.Forms.Button
     Friend WithEvents Btn_leggi_num_riavvii As System.Windows.Forms.Button
     Friend WithEvents Btn_azzera_num_riavvii As System.Windows.Forms.Button

@@ -73,13 +73,13 @@ Public Class Form1
 
                 ' The six password characters are read most significant first as a 24-bit number,
                 ' each digit weighted by a power of 16; for example "00001F" gives 1*16 + 15 = 31.
-                If Len(TextBox1.Text) <> 6 Then MessageBox.Show("Occorre inserire una password di 6 caratteri esadecimali, ad esempio B631D5 ")
-                Dim valore As Integer = ToHex(TextBox1.Text.Substring(0, 1)) * 1048576
-                valore = ToHex(TextBox1.Text.Substring(1, 1)) * 65536 + valore
-                valore = ToHex(TextBox1.Text.Substring(2, 1)) * 4096 + valore
-                valore = ToHex(TextBox1.Text.Substring(3, 1)) * 256 + valore
-                valore = ToHex(TextBox1.Text.Substring(4, 1)) * 16 + valore
-                valore = ToHex(TextBox1.Text.Substring(5, 1)) + valore
+                If Len(TxtPassword.Text) <> 6 Then MessageBox.Show("Occorre inserire una password di 6 caratteri esadecimali, ad esempio B631D5 ")
+                Dim valore As Integer = ToHex(TxtPassword.Text.Substring(0, 1)) * 1048576
+                valore = ToHex(TxtPassword.Text.Substring(1, 1)) * 65536 + valore
+                valore = ToHex(TxtPassword.Text.Substring(2, 1)) * 4096 + valore
+                valore = ToHex(TxtPassword.Text.Substring(3, 1)) * 256 + valore
+                valore = ToHex(TxtPassword.Text.Substring(4, 1)) * 16 + valore
+                valore = ToHex(TxtPassword.Text.Substring(5, 1)) + valore
 
                 ' The expected answer is the challenge XOR the password value, keeping only the
                 ' last six decimal digits; for example challenge 000005 with password 000003 gives

@@ -153,7 +153,7 @@ Public Class Form1Tests
         Assert.Equal(1, Clicca(form.Btn_cambio_PW))
         Assert.Equal("OK", Risposta())
 
-        form.TextBox1.Text = "00001F"
+        form.TxtPassword.Text = "00001F"
         form.TxtSend.Text = "?000005"
         Clicca(form.Btn_invia)
         Assert.Equal(" 26", form.Lbl_atteso.Text)
@@ -161,7 +161,7 @@ Public Class Form1Tests
 
         Assert.Equal(0, Clicca(form.Btn_reset_password))
         Assert.Equal("OK", Risposta())
-        form.TextBox1.Text = "B631D5"
+        form.TxtPassword.Text = "B631D5"
         form.TxtSend.Text = "?000005"
         Clicca(form.Btn_invia)
         Assert.Equal("940304", Risposta())
